@@ -286,6 +286,26 @@ Partial Public Class StationClockControl
 
             Return oPen
         End Function
+        Public Function GetPoints() As PointF()
+            Dim oPoint(1) As PointF
+            Dim iRelativeLength As Integer
+            ' Same order as GetPen: the quarter-hour test comes first.
+            If iAngle Mod 90 = 0 Then
+                iRelativeLength = iRelativeLength15Minutes
+            ElseIf iAngle Mod 30 = 0 Then
+                iRelativeLength = iRelativeLength5Minutes
+            Else
+                iRelativeLength = iRelativeLengthMinutes
+            End If
+            ' Angles as in Zeiger.GetPoints. The mark runs from the rim (half of Clocksize) inward
+            ' by its relative length, a percentage of the radius.
+            oPoint1 = New PointF(Math.Cos((90 - iAngle) * Math.PI / 180) * iClocksize / 2, (-1) * (Math.Sin((90 - iAngle) * Math.PI / 180) * iClocksize / 2))
+            oPoint2 = New PointF(Math.Cos((90 - iAngle) * Math.PI / 180) * (iClocksize * (100 - iRelativeLength) / 100) / 2, (-1) * (Math.Sin((90 - iAngle) * Math.PI / 180) * (iClocksize * (100 - iRelativeLength) / 100) / 2))
+            ' Draw relies on this order: index 0 is on the rim, 1 is the inner end.
+            oPoint.SetValue(oPoint1, 0)
+            oPoint.SetValue(oPoint2, 1)
+            Return oPoint
+        End Function
         Public Sub Draw(ByVal oGraphic As System.Windows.Forms.PaintEventArgs, ByVal bDisabled As Boolean)
             Dim oPath As New Drawing2D.GraphicsPath
             Dim oPoint() As PointF
