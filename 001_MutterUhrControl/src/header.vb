@@ -675,10 +675,25 @@ Module header
         ''' Returns the internal array itself, so callers that write into it change this
         ''' object's contents.
         ''' </summary>
-        Public ReadOnly Property inall As String()
+        Public Property inall As String()
             Get
                 Return aInDataArray
             End Get
+            ' The glp reply: year, month, day, weekday (0 = Sunday), hour, minute, second.
+            Set(value As String())
+                aInDataArray = value
+                iYear = Convert.ToInt32(value(0))
+                iMonth = Convert.ToInt32(value(1))
+                iDay = Convert.ToInt32(value(2))
+                iWeekday = Convert.ToInt32(value(3))
+                iHour = Convert.ToInt32(value(4))
+                iMinute = Convert.ToInt32(value(5))
+                iSecond = Convert.ToInt32(value(6))
+                oPowerfaultDateTime = New Date(iYear, iMonth, iDay, iHour, iMinute, iSecond)
+                sPowerfaultDateTimetext = fGetWeekdayString(iWeekday) & " " & fGetIntAS2DigitString(iDay) & "." & fGetIntAS2DigitString(iMonth) _
+                                          & "." & iYear.ToString & " " & fGetIntAS2DigitString(iHour) & ":" & fGetIntAS2DigitString(iMinute) _
+                                          & ":" & fGetIntAS2DigitString(iSecond)
+            End Set
         End Property
     End Class
     ''' <summary>
@@ -977,11 +992,39 @@ Module header
         ''' Returns the internal array itself, so writes through it change this object's
         ''' contents.
         ''' </summary>
-        Public ReadOnly Property inall As String()
+        Public Property inall As String()
 
             Get
                 Return aInDataArray
             End Get
+            ' The gd7 reply: year, month, day, weekday, hour, minute, second, valid4seconds,
+            ' laststatus, currentstatus, lastreceivedinseconds, MEZ flag (1 = MEZ, 0 = MESZ).
+            Set(value As String())
+                aInDataArray = value
+                iYear = Convert.ToInt32(value(0))
+                iMonth = Convert.ToInt32(value(1))
+                iDay = Convert.ToInt32(value(2))
+                iWeekday = Convert.ToInt32(value(3))
+                iHour = Convert.ToInt32(value(4))
+                iMinute = Convert.ToInt32(value(5))
+                iSecond = Convert.ToInt32(value(6))
+                iValid4Seconds = Convert.ToInt32(value(7))
+                iLastStatus = Convert.ToInt32(value(8))
+                iCurrentStatus = Convert.ToInt32(value(9))
+                iLastReceivedInSeconds = Convert.ToUInt32(value(10))
+                bMEZ = (value(11) = "1")
+                ' Before the first reception the clock reports month and day 0, which is no date.
+                If (iMonth = 0) Or (iDay = 0) Then
+                    sDCF77Date = oTranslatedStrings.NoDCF77DataReceived
+                Else
+                    oDCF77DateTime = New Date(iYear, iMonth, iDay, iHour, iMinute, iSecond)
+                    sDCF77Date = fGetWeekdayString(iWeekday) & " " & fGetIntAS2DigitString(iDay) & "." & fGetIntAS2DigitString(iMonth) _
+                                 & "." & iYear.ToString & " " & fGetIntAS2DigitString(iHour) & ":" & fGetIntAS2DigitString(iMinute) _
+                                 & ":" & fGetIntAS2DigitString(iSecond) & " " & fGetMEZString(bMEZ)
+                End If
+                sLastResultText = fGetLastResultText(iLastStatus)
+                sCurrentStateText = fGetCurrentStatusText(iCurrentStatus)
+            End Set
         End Property
         ''' <summary>
         ''' Keeps a reference to the shared TranslatedString, so language changes apply to texts
