@@ -50,7 +50,7 @@ Public Class ComSettings
 
     Private Sub ComboBoxComPorts_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ComboBoxComPorts.SelectedIndexChanged
         'Enable COM Port and set Parameters
-        If MutterUhrControlMain.oCOMPort.IsOpen = True Then
+        If MutterUhrControlMain.oCOMPort IsNot Nothing AndAlso MutterUhrControlMain.oCOMPort.IsOpen = True Then
             MutterUhrControlMain.oCOMPort.Close()
         End If
         ' The list is sorted, so this fallback is the alphabetically first name, e.g. "COM10"

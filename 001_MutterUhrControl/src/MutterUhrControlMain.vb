@@ -105,7 +105,8 @@ Public Class MutterUhrControlMain
             ' A stored port that is no longer present is removed, so the next start asks for a
             ' port again.
             If (ComSettings.ComboBoxComPorts.Items.Contains(sCOMPort)) Then
-                If fOpenCOM(sCOMPort, SERIAL_BAUD_RATE, 8, 0, 1, 0, oCOMPort) Then
+                ' The COM port dialog above may have opened this port already.
+                If fOpenCOM(sCOMPort, SERIAL_BAUD_RATE, 8, 0, 1, 0, oCOMPort) OrElse oCOMPort.IsOpen Then
                     fUpdateStatusBarCOMPort(oCOMPort, sCOMPort)
                     fGetClockModes()
                     ' fGetClockModes sets bSerialConnected through fGetStatus when the clock
