@@ -118,6 +118,9 @@ Public Class JobTests
                             Assert.True(fWaitFor(Function() oMain.SyncingGroupBox.Visible))
                             Assert.Equal("Synchronisation aktiv (Vorwärts)", oMain.SyncingGroupBox.Text)
                             Assert.Equal(oTarget.ToString("HH:mm") & ":00", oMain.SyncSlavesToLabel.Text)
+                            ' The target stands still while the slaves move.
+                            fWaitFor(Function() oMain.SyncSlavesToLabel.Text <> oTarget.ToString("HH:mm") & ":00", 3)
+                            Assert.Equal(oTarget.ToString("HH:mm") & ":00", oMain.SyncSlavesToLabel.Text)
                         End Sub)
     End Sub
 

@@ -15,6 +15,10 @@ Module ProgramRun
     ''' </summary>
     Public aMessages As New List(Of String)
     ''' <summary>
+    ''' What the program's event handlers threw; Mono would show it in a dialog of its own.
+    ''' </summary>
+    Public aErrors As New List(Of Exception)
+    ''' <summary>
     ''' The stand-in that the running test's window talks to.
     ''' </summary>
     Public oStandIn As Process
@@ -50,6 +54,7 @@ Module ProgramRun
     Private Sub fUiLoop()
         Dim oMessageTimer As New Windows.Forms.Timer With {.Interval = 100}
         AddHandler oMessageTimer.Tick, AddressOf fCloseMessageBoxes
+        AddHandler Application.ThreadException, Sub(sender, e) aErrors.Add(e.Exception)
         oMessageTimer.Start()
         For Each oAction As Action In oWork.GetConsumingEnumerable()
             oAction()
@@ -111,7 +116,9 @@ Module ProgramRun
                             End If
                             fGetRegistry().SetValue(MutterUhrControlMain.REGISTRY_KEY_LANGUAGE, "DE")
                             aMessages.Clear()
+                            aErrors.Clear()
                             oTest(fShowMain())
+                            Assert.Empty(aErrors)
                         Finally
                             fCloseMain()
                             fStopStandIn(oStandIn)
@@ -141,7 +148,15 @@ Module ProgramRun
         oHandler = Sub(sender, e)
                        If oDialog.Visible Then
                            RemoveHandler oDialog.VisibleChanged, oHandler
-                           oDialog.BeginInvoke(oAnswer)
+                           oDialog.BeginInvoke(Sub()
+                                                   Try
+                                                       oAnswer()
+                                                   Catch ex As Exception
+                                                       ' A fault while answering fails the test, not hangs it.
+                                                       aErrors.Add(ex)
+                                                       oDialog.DialogResult = DialogResult.Cancel
+                                                   End Try
+                                               End Sub)
                        End If
                    End Sub
         AddHandler oDialog.VisibleChanged, oHandler
