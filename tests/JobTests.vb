@@ -232,11 +232,12 @@ Public Class JobTests
                             ' The slaves gain a minute a second on the target.
                             Assert.True(fWaitFor(Function() oMain.MinutesLeftLabel.Text < iMinutesLeft))
                             ' A target behind the slaves is waited for.
-                            fMoveSlaves(oMain, oDialog, Now.AddMinutes(-10))
+                            Dim oTarget As Date = Now.AddMinutes(-10)
+                            fMoveSlaves(oMain, oDialog, oTarget)
                             Assert.True(fWaitFor(Function() oMain.SyncingGroupBox.Text = "Synchronisation aktiv (Wartenend)"))
                             Assert.True(oMain.SyncingGroupBox.Visible)
                             Assert.InRange(CInt(oMain.MinutesLeftLabel.Text), 10, 40)
-                            Assert.StartsWith(Now.AddMinutes(-10).ToString("HH:mm"), oMain.SyncSlavesToLabel.Text)
+                            Assert.StartsWith(oTarget.ToString("HH:mm"), oMain.SyncSlavesToLabel.Text)
                             Assert.Equal(oMain.SyncSlavesToLabel.Text, oMain.NewClockTimeStationClockControl.Time.ToString("HH:mm:ss"))
                         End Sub)
     End Sub
