@@ -40,6 +40,14 @@ Public Class JobTests
                             Dim oComSettings As ComSettings = Global.MutterUhrControl.My.MyProject.Forms.MutterUhrControl_ComSettings
                             Dim oSecond As Process = fStartStandIn("/dev/ttyUSB1", "name=Zweite")
                             Try
+                                ' Cancel keeps the stored port, and the open port with it.
+                                fAnswer(oComSettings, Sub()
+                                                          oComSettings.ComboBoxComPorts.SelectedItem = "/dev/ttyUSB1"
+                                                          oComSettings.Cancel_Button.PerformClick()
+                                                      End Sub)
+                                oMain.COMPortToolStripMenuItem.PerformClick()
+                                Assert.Equal(STANDIN_PORT, oMain.oCOMPort.PortName)
+                                Assert.True(oMain.oCOMPort.IsOpen)
                                 fAnswer(oComSettings, Sub()
                                                           oComSettings.ComboBoxComPorts.SelectedItem = "/dev/ttyUSB1"
                                                           oComSettings.OK_Button.PerformClick()

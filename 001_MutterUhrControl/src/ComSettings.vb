@@ -30,6 +30,7 @@ Public Class ComSettings
         If (System.IO.Ports.SerialPort.GetPortNames.Length = 0) Then
             MsgBox("No COM Ports found! Exit Applications", MsgBoxStyle.Critical, "ERR0R")
             Application.Exit()
+            Exit Sub
         End If
 
         For Each listOfPorts In System.IO.Ports.SerialPort.GetPortNames()
@@ -64,5 +65,18 @@ Public Class ComSettings
         ' Nothing is written to the registry here, so the saved port stays as before.
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
+    End Sub
+
+    Private Sub ComSettings_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' Cancel or the close box: the list may have switched the live port, so the saved port
+        ' is opened again, or the live one closed when no port is saved yet.
+        If Me.DialogResult <> Windows.Forms.DialogResult.OK AndAlso MutterUhrControlMain.oCOMPort IsNot Nothing _
+           AndAlso MutterUhrControlMain.oCOMPort.PortName <> MutterUhrControlMain.sCOMPort Then
+            If Not IsNothing(MutterUhrControlMain.sCOMPort) AndAlso MutterUhrControlMain.sCOMPort.Length > 2 Then
+                MutterUhrControlMain.fOpenCOM(MutterUhrControlMain.sCOMPort, 9600, 8, 0, 1, 0, MutterUhrControlMain.oCOMPort)
+            Else
+                MutterUhrControlMain.oCOMPort.Close()
+            End If
+        End If
     End Sub
 End Class

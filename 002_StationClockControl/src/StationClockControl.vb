@@ -309,13 +309,17 @@ Partial Public Class StationClockControl
         Public Sub Draw(ByVal oGraphic As System.Windows.Forms.PaintEventArgs, ByVal bDisabled As Boolean)
             Dim oPath As New Drawing2D.GraphicsPath
             Dim oPoint() As PointF
+            Dim oPen As Pen
             oPoint = Me.GetPoints
             oPath.AddLine(oPoint(0), oPoint(1))
             If Not bDisabled Then
-                oGraphic.Graphics.DrawPath(Me.GetPen(Drawing.Color.Black), oPath)
+                oPen = Me.GetPen(Drawing.Color.Black)
             Else
-                oGraphic.Graphics.DrawPath(Me.GetPen(Drawing.Color.Gray), oPath)
+                oPen = Me.GetPen(Drawing.Color.Gray)
             End If
+            oGraphic.Graphics.DrawPath(oPen, oPath)
+            oPen.Dispose()
+            oPath.Dispose()
         End Sub
     End Class
     Public Class Circle
@@ -363,6 +367,7 @@ Partial Public Class StationClockControl
 
 
             grafic.FillEllipse(brush, rec)
+            brush.Dispose()
 
         End Sub
     End Class
@@ -470,15 +475,21 @@ Partial Public Class StationClockControl
         Public Sub Draw(ByVal oGraph As System.Windows.Forms.PaintEventArgs, ByVal bDisabled As Boolean)
             Dim oPath As New System.Drawing.Drawing2D.GraphicsPath
             Dim oPoint() As PointF
+            Dim oPen As Pen
             oPoint = Me.GetPoints
             oPath.AddLine(oPoint(0), oPoint(1))
 
             ' The tip is stroked with a triangle end cap. The pen for the tail keeps the default
-            ' flat cap.
-            oGraph.Graphics.DrawPath(Me.GetPen(True, bDisabled), oPath)
-            oPath.ClearMarkers()
+            ' flat cap, and the path is emptied first so it holds the tail alone.
+            oPen = Me.GetPen(True, bDisabled)
+            oGraph.Graphics.DrawPath(oPen, oPath)
+            oPen.Dispose()
+            oPath.Reset()
             oPath.AddLine(oPoint(0), oPoint(2))
-            oGraph.Graphics.DrawPath(Me.GetPen(False, bDisabled), oPath)
+            oPen = Me.GetPen(False, bDisabled)
+            oGraph.Graphics.DrawPath(oPen, oPath)
+            oPen.Dispose()
+            oPath.Dispose()
         End Sub
         ''' <summary>
         ''' These values hold only until fSetDimension sets the sizes for the control.
