@@ -14,9 +14,10 @@ Public Class ComSettings
                 'Update Selected COM Port in Registry
                 MutterUhrControlMain.sCOMPort = ComboBoxComPorts.SelectedItem.ToString()
                 ' Saved so the next load preselects this port.
-                MutterUhrControlMain.oRegApplication.SetValue("COMPort", ComboBoxComPorts.SelectedItem)
+                MutterUhrControlMain.oRegApplication.SetValue(MutterUhrControlMain.REGISTRY_KEY_COMPORT, ComboBoxComPorts.SelectedItem)
                 'Enable COM Port and set Parameters
-                MutterUhrControlMain.fOpenCOM(MutterUhrControlMain.sCOMPort, 9600, 8, 0, 1, 0, MutterUhrControlMain.oCOMPort)
+                MutterUhrControlMain.fOpenCOM(MutterUhrControlMain.sCOMPort, MutterUhrControlMain.SERIAL_BAUD_RATE, MutterUhrControlMain.SERIAL_DATA_BITS, MutterUhrControlMain.SERIAL_PARITY, _
+                                              MutterUhrControlMain.SERIAL_STOP_BITS, MutterUhrControlMain.SERIAL_HANDSHAKE, MutterUhrControlMain.oCOMPort)
             End If
         End If
         Me.DialogResult = Windows.Forms.DialogResult.OK
@@ -58,7 +59,8 @@ Public Class ComSettings
         ' comes before "COM3".
         Dim sSelectedPort As String = ComboBoxComPorts.Items(0).ToString
         If ComboBoxComPorts.SelectedIndex >= 0 Then sSelectedPort = ComboBoxComPorts.SelectedItem.ToString
-        MutterUhrControlMain.fOpenCOM(sSelectedPort, 9600, 8, 0, 1, 0, MutterUhrControlMain.oCOMPort)
+        MutterUhrControlMain.fOpenCOM(sSelectedPort, MutterUhrControlMain.SERIAL_BAUD_RATE, MutterUhrControlMain.SERIAL_DATA_BITS, MutterUhrControlMain.SERIAL_PARITY, _
+                                      MutterUhrControlMain.SERIAL_STOP_BITS, MutterUhrControlMain.SERIAL_HANDSHAKE, MutterUhrControlMain.oCOMPort)
     End Sub
 
     Private Sub Cancel_Button_Click_1(sender As System.Object, e As System.EventArgs) Handles Cancel_Button.Click
@@ -73,7 +75,8 @@ Public Class ComSettings
         If Me.DialogResult <> Windows.Forms.DialogResult.OK AndAlso MutterUhrControlMain.oCOMPort IsNot Nothing _
            AndAlso MutterUhrControlMain.oCOMPort.PortName <> MutterUhrControlMain.sCOMPort Then
             If Not IsNothing(MutterUhrControlMain.sCOMPort) AndAlso MutterUhrControlMain.sCOMPort.Length > 2 Then
-                MutterUhrControlMain.fOpenCOM(MutterUhrControlMain.sCOMPort, 9600, 8, 0, 1, 0, MutterUhrControlMain.oCOMPort)
+                MutterUhrControlMain.fOpenCOM(MutterUhrControlMain.sCOMPort, MutterUhrControlMain.SERIAL_BAUD_RATE, MutterUhrControlMain.SERIAL_DATA_BITS, MutterUhrControlMain.SERIAL_PARITY, _
+                                              MutterUhrControlMain.SERIAL_STOP_BITS, MutterUhrControlMain.SERIAL_HANDSHAKE, MutterUhrControlMain.oCOMPort)
             Else
                 MutterUhrControlMain.oCOMPort.Close()
             End If

@@ -106,7 +106,7 @@ Public Class MutterUhrControlMain
             ' port again.
             If (ComSettings.ComboBoxComPorts.Items.Contains(sCOMPort)) Then
                 ' The COM port dialog above may have opened this port already.
-                If fOpenCOM(sCOMPort, SERIAL_BAUD_RATE, 8, 0, 1, 0, oCOMPort) OrElse oCOMPort.IsOpen Then
+                If fOpenCOM(sCOMPort, SERIAL_BAUD_RATE, SERIAL_DATA_BITS, SERIAL_PARITY, SERIAL_STOP_BITS, SERIAL_HANDSHAKE, oCOMPort) OrElse oCOMPort.IsOpen Then
                     fUpdateStatusBarCOMPort(oCOMPort, sCOMPort)
                     fGetClockModes()
                     ' fGetClockModes sets bSerialConnected through fGetStatus when the clock

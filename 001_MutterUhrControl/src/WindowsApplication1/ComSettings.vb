@@ -10,7 +10,7 @@ Public Class ComSettings
         If ((TypeName(ComboBoxComPorts.SelectedItem) = "String") AndAlso (CType(ComboBoxComPorts.SelectedItem.ToString(), String).Length > 2)) Then
             MutterUhrControlMain.sCOMPort = CType(ComboBoxComPorts.SelectedItem.ToString(), String)
             MutterUhrControlMain.ToolStripStatusLabelCOMPort.Text = "COM Port: " & MutterUhrControlMain.sCOMPort
-            MutterUhrControlMain.oRegApplication.SetValue("COMPort", ComboBoxComPorts.SelectedItem)
+            MutterUhrControlMain.oRegApplication.SetValue(MutterUhrControlMain.REGISTRY_KEY_COMPORT, ComboBoxComPorts.SelectedItem)
         End If
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
