@@ -6,7 +6,7 @@ Partial Public Class StationClockControl
     Inherits System.Windows.Forms.UserControl
 
     Private oTime As DateTime
-    <System.ComponentModel.DefaultValue(CStr(("0:00:01")))> _
+    <System.ComponentModel.DefaultValue("0:00:01")> _
     Public Property Time() As DateTime
         Get
             Return oTime

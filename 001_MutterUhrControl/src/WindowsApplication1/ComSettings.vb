@@ -7,8 +7,8 @@ Public Class ComSettings
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         ' With nothing selected, TypeName gives "Nothing", so the previous port is kept, yet the
         ' dialog still closes with OK.
-        If ((TypeName(ComboBoxComPorts.SelectedItem) = "String") AndAlso (CType(ComboBoxComPorts.SelectedItem.ToString(), String).Length > 2)) Then
-            MutterUhrControlMain.sCOMPort = CType(ComboBoxComPorts.SelectedItem.ToString(), String)
+        If ((TypeName(ComboBoxComPorts.SelectedItem) = "String") AndAlso (ComboBoxComPorts.SelectedItem.ToString().Length > 2)) Then
+            MutterUhrControlMain.sCOMPort = ComboBoxComPorts.SelectedItem.ToString()
             MutterUhrControlMain.ToolStripStatusLabelCOMPort.Text = "COM Port: " & MutterUhrControlMain.sCOMPort
             MutterUhrControlMain.oRegApplication.SetValue(MutterUhrControlMain.REGISTRY_KEY_COMPORT, ComboBoxComPorts.SelectedItem)
         End If
