@@ -25,7 +25,7 @@ Public Class ComSettings
     End Sub
 
     Private Sub ComSettings_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        Dim listOfPorts As String
+        Dim sPortName As String
         ComboBoxComPorts.Items.Clear()
 
         If (System.IO.Ports.SerialPort.GetPortNames.Length = 0) Then
@@ -34,9 +34,9 @@ Public Class ComSettings
             Exit Sub
         End If
 
-        For Each listOfPorts In System.IO.Ports.SerialPort.GetPortNames()
-            ComboBoxComPorts.Items.Add(listOfPorts)
-        Next listOfPorts
+        For Each sPortName In System.IO.Ports.SerialPort.GetPortNames()
+            ComboBoxComPorts.Items.Add(sPortName)
+        Next sPortName
 
         'set ComPort to be selected
         If Not IsNothing(MutterUhrControlMain.sCOMPort) Then

@@ -14,7 +14,7 @@ Public Class SetPulseWidth
         Me.Close()
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxPulseWidth.SelectedIndexChanged
+    Private Sub ComboBoxPulseWidth_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxPulseWidth.SelectedIndexChanged
 
     End Sub
 End Class
